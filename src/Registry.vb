@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 ''' back whenever the value is missing or cannot be read, so later reads find it.
 ''' </summary>
 Module Registry
-    Private Const BaseKey As String = "\Software\NorveTec\ReRemind"
+    Private Const BaseKey As String = "Software\NorveTec\ReRemind"
 
     Public Function GetRegValueBool(ByVal ValueName As String, ByVal DefaultValue As Boolean) As Boolean
         Try
