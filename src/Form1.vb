@@ -2,7 +2,7 @@ Public Class Form1
 
     Declare Function ActivateService Lib "Coredll" (ByVal lpszDevKey As String, ByVal dwClientInfo As Integer) As IntPtr
     Declare Function DeregisterService Lib "Coredll" (ByVal hDevice As IntPtr) As Boolean
-    Declare Function GetServiceHandle Lib "Coredll" (ByVal szPrefix As String, ByVal szDllName As String, ByVal pdwDllBuf As Integer) As IntPtr
+    Declare Function GetServiceHandle Lib "Coredll" (ByVal szPrefix As String, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal szDllName As String, ByVal pdwDllBuf As Integer) As IntPtr
 
     Public Sub New()
         MyBase.New()
