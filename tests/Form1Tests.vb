@@ -9,6 +9,14 @@ Public Class Form1Tests
         Assert.Empty(captions)
     End Function
 
+    ''' <summary>The values that the window shows, in LoadRegistry's order.</summary>
+    Private Function Shown(ByVal window As Form1) As Object()
+        Return {window.NumericUpDownInterval.Value, window.CheckBoxUseDontNotifyDuring.Checked, window.NumericUpDownStart.Value,
+                window.NumericUpDownEnd.Value, window.CheckBoxNotifyReminder.Checked, window.CheckBoxNotifyMissedCalls.Checked,
+                window.CheckBoxNotifyVoiceMail.Checked, window.CheckBoxNotifySMS.Checked, window.CheckBoxNotifyEmail.Checked,
+                window.CheckBoxNotifyWhileAwake.Checked, window.CheckBoxWakeUp.Checked, window.TextBoxSound.Text}
+    End Function
+
     <Fact>
     Public Sub StartShowsEachStoredSetting()
         ClearSettings()
@@ -17,20 +25,17 @@ Public Class Form1Tests
         key.SetValue("UseInactiveTime", 1)
         key.SetValue("HourInactiveStart", 22)
         key.SetValue("HourInactiveEnd", 7)
-        For Each name In {"NotifyReminder", "NotifyMissedCall", "NotifyVoiceMail", "NotifySMS", "NotifyEmail"}
-            key.SetValue(name, 0)
-        Next
+        key.SetValue("NotifyReminder", 0)
+        key.SetValue("NotifyMissedCall", 1)
+        key.SetValue("NotifyVoiceMail", 0)
+        key.SetValue("NotifySMS", 1)
+        key.SetValue("NotifyEmail", 0)
         key.SetValue("NotifyWhileOn", 1)
         key.SetValue("PowerOnBeforePlay", 1)
         key.SetValue("SoundFile", "\snd\ring.WAV")
 
         Using window = OpenForm1()
-            Assert.Equal({30D, 22D, 7D}, {window.NumericUpDownInterval.Value, window.NumericUpDownStart.Value, window.NumericUpDownEnd.Value})
-            Assert.Equal({True, False, False, False, False, False, True, True},
-                         {window.CheckBoxUseDontNotifyDuring.Checked, window.CheckBoxNotifyReminder.Checked, window.CheckBoxNotifyMissedCalls.Checked,
-                          window.CheckBoxNotifyVoiceMail.Checked, window.CheckBoxNotifySMS.Checked, window.CheckBoxNotifyEmail.Checked,
-                          window.CheckBoxNotifyWhileAwake.Checked, window.CheckBoxWakeUp.Checked})
-            Assert.Equal("\snd\ring.WAV", window.TextBoxSound.Text)
+            Assert.Equal(New Object() {30D, True, 22D, 7D, False, True, False, True, False, True, True, "\snd\ring.WAV"}, Shown(window))
         End Using
     End Sub
 
@@ -38,7 +43,7 @@ Public Class Form1Tests
     Public Sub FirstStartWritesEachDefaultBack()
         ClearSettings()
         Using window = OpenForm1()
-            Assert.Equal(15D, window.NumericUpDownInterval.Value)
+            Assert.Equal(New Object() {15D, False, 0D, 0D, True, True, True, True, True, False, False, "\Program Files\ReRemind\crystal.wav"}, Shown(window))
         End Using
         Dim key = Settings()
         Dim stored = key.GetValueNames.OrderBy(Function(n) n).Select(Function(n) n & "=" & key.GetValue(n).ToString)
@@ -85,9 +90,7 @@ Public Class Form1Tests
         window.NumericUpDownStart.Value = 23
         window.NumericUpDownEnd.Value = 6
         window.CheckBoxNotifyReminder.Checked = False
-        window.CheckBoxNotifyMissedCalls.Checked = False
         window.CheckBoxNotifyVoiceMail.Checked = False
-        window.CheckBoxNotifySMS.Checked = False
         window.CheckBoxNotifyEmail.Checked = False
         window.CheckBoxNotifyWhileAwake.Checked = True
         window.CheckBoxWakeUp.Checked = True
@@ -98,12 +101,7 @@ Public Class Form1Tests
         Assert.True(window.IsDisposed)
 
         window = OpenForm1()
-        Assert.Equal({45D, 23D, 6D}, {window.NumericUpDownInterval.Value, window.NumericUpDownStart.Value, window.NumericUpDownEnd.Value})
-        Assert.Equal({True, False, False, False, False, False, True, True},
-                     {window.CheckBoxUseDontNotifyDuring.Checked, window.CheckBoxNotifyReminder.Checked, window.CheckBoxNotifyMissedCalls.Checked,
-                      window.CheckBoxNotifyVoiceMail.Checked, window.CheckBoxNotifySMS.Checked, window.CheckBoxNotifyEmail.Checked,
-                      window.CheckBoxNotifyWhileAwake.Checked, window.CheckBoxWakeUp.Checked})
-        Assert.Equal("\snd\ring.WAV", window.TextBoxSound.Text)
+        Assert.Equal(New Object() {45D, True, 23D, 6D, False, True, False, True, False, True, True, "\snd\ring.WAV"}, Shown(window))
 
         Assert.Equal({"GetServiceHandle(""RER0:"", NULL, 0)", "DeregisterService(1)", "ActivateService(""ReRemindSvc"", 0)"},
                      Save(window))
