@@ -1,12 +1,18 @@
 Imports System.IO
 
 Public Class SelectFileTests
+    Implements IDisposable
+
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath, "reremind-" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(folder, "sub"))
         File.WriteAllText(Path.Combine(folder, "ring.WAV"), "")
         File.WriteAllText(Path.Combine(folder, "note.txt"), "")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(folder, True)
     End Sub
 
     ''' <summary>Expands the chooser's tree from "\" down to the test folder.</summary>

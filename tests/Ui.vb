@@ -86,6 +86,8 @@ Friend Module Ui
             dup2(saved, 2)
             close(saved)
         End Try
-        Return File.ReadAllLines(log).Where(Function(l) l.StartsWith("coredll: ")).Select(Function(l) l.Substring(9)).ToArray
+        Dim lines As String() = File.ReadAllLines(log)
+        File.Delete(log)
+        Return lines.Where(Function(l) l.StartsWith("coredll: ")).Select(Function(l) l.Substring(9)).ToArray
     End Function
 End Module
