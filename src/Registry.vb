@@ -10,31 +10,31 @@ Module Registry
     Public Function GetRegValueBool(ByVal ValueName As String, ByVal DefaultValue As Boolean) As Boolean
         Try
             ' CreateSubKey opens the key and creates it if absent, so a first run still succeeds.
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
 
-            If Not RegKey.GetValue(ValueName) Is Nothing Then
-                Try
-                    ' The value is parsed from its text form, so a DWord or a numeric string both
-                    ' work. Anything non-numeric falls through to the catch and is overwritten
-                    ' with the default.
-                    Dim RegValue As Integer = Int32.Parse(RegKey.GetValue(ValueName).ToString)
-                    If RegValue = 0 Then
-                        Return False
-                    ElseIf RegValue <> 1 Then
-                        RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
-                    End If
-                    Return True
-                Catch
-                End Try
-            End If
+                If Not RegKey.GetValue(ValueName) Is Nothing Then
+                    Try
+                        ' The value is parsed from its text form, so a DWord or a numeric string both
+                        ' work. Anything non-numeric falls through to the catch and is overwritten
+                        ' with the default.
+                        Dim RegValue As Integer = Int32.Parse(RegKey.GetValue(ValueName).ToString)
+                        If RegValue = 0 Then
+                            Return False
+                        ElseIf RegValue <> 1 Then
+                            RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
+                        End If
+                        Return True
+                    Catch
+                    End Try
+                End If
 
-            'No value set, create one using the default value and return default
-            If DefaultValue = True Then
-                RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
-            Else
-                RegKey.SetValue(ValueName, 0, RegistryValueKind.DWord)
-            End If
-            RegKey = Nothing
+                'No value set, create one using the default value and return default
+                If DefaultValue = True Then
+                    RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
+                Else
+                    RegKey.SetValue(ValueName, 0, RegistryValueKind.DWord)
+                End If
+            End Using
 
         Catch Ex As Exception
             ' Any failure, including a failed write of the default, is rethrown with the value
@@ -47,13 +47,13 @@ Module Registry
 
     Public Sub SetRegValueBool(ByVal ValueName As String, ByVal Value As Boolean)
         Try
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
-            If Value = True Then
-                RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
-            Else
-                RegKey.SetValue(ValueName, 0, RegistryValueKind.DWord)
-            End If
-            RegKey = Nothing
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+                If Value = True Then
+                    RegKey.SetValue(ValueName, 1, RegistryValueKind.DWord)
+                Else
+                    RegKey.SetValue(ValueName, 0, RegistryValueKind.DWord)
+                End If
+            End Using
         Catch Ex As Exception
             Throw New Exception("Unable to open registry [SET " & ValueName & "].  Error: " & Ex.Message, Ex)
         End Try
@@ -61,20 +61,20 @@ Module Registry
 
     Public Function GetRegValueInt(ByVal ValueName As String, ByVal DefaultValue As Integer) As Integer
         Try
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
 
-            If Not RegKey.GetValue(ValueName) Is Nothing Then
-                Try
-                    ' A value that does not parse, e.g. "abc" or a number beyond Int32 range, is
-                    ' replaced by the default.
-                    Return Int32.Parse(RegKey.GetValue(ValueName).ToString)
-                Catch
-                End Try
-            End If
+                If Not RegKey.GetValue(ValueName) Is Nothing Then
+                    Try
+                        ' A value that does not parse, e.g. "abc" or a number beyond Int32 range, is
+                        ' replaced by the default.
+                        Return Int32.Parse(RegKey.GetValue(ValueName).ToString)
+                    Catch
+                    End Try
+                End If
 
-            'No value set, create one using the default value and return default
-            RegKey.SetValue(ValueName, DefaultValue, RegistryValueKind.DWord)
-            RegKey = Nothing
+                'No value set, create one using the default value and return default
+                RegKey.SetValue(ValueName, DefaultValue, RegistryValueKind.DWord)
+            End Using
 
         Catch Ex As Exception
             Throw New Exception("Unable to open registry [GET " & ValueName & "].  Error: " & Ex.Message, Ex)
@@ -85,9 +85,9 @@ Module Registry
 
     Public Sub SetRegValueInt(ByVal ValueName As String, ByVal Value As Integer)
         Try
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
-            RegKey.SetValue(ValueName, Value, RegistryValueKind.DWord)
-            RegKey = Nothing
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+                RegKey.SetValue(ValueName, Value, RegistryValueKind.DWord)
+            End Using
         Catch Ex As Exception
             Throw New Exception("Unable to open registry [SET " & ValueName & "].  Error: " & Ex.Message, Ex)
         End Try
@@ -95,19 +95,19 @@ Module Registry
 
     Public Function GetRegValueString(ByVal ValueName As String, ByVal DefaultValue As String) As String
         Try
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
 
-            If Not RegKey.GetValue(ValueName) Is Nothing Then
-                Try
-                    ' Any stored kind is returned as its text, so a DWord 7 reads as "7".
-                    Return RegKey.GetValue(ValueName).ToString
-                Catch
-                End Try
-            End If
+                If Not RegKey.GetValue(ValueName) Is Nothing Then
+                    Try
+                        ' Any stored kind is returned as its text, so a DWord 7 reads as "7".
+                        Return RegKey.GetValue(ValueName).ToString
+                    Catch
+                    End Try
+                End If
 
-            'No value set, create one using the default value and return default
-            RegKey.SetValue(ValueName, DefaultValue, RegistryValueKind.String)
-            RegKey = Nothing
+                'No value set, create one using the default value and return default
+                RegKey.SetValue(ValueName, DefaultValue, RegistryValueKind.String)
+            End Using
 
         Catch Ex As Exception
             Throw New Exception("Unable to open registry [GET " & ValueName & "].  Error: " & Ex.Message, Ex)
@@ -118,9 +118,9 @@ Module Registry
 
     Public Sub SetRegValueString(ByVal ValueName As String, ByVal Value As String)
         Try
-            Dim RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
-            RegKey.SetValue(ValueName, Value, RegistryValueKind.String)
-            RegKey = Nothing
+            Using RegKey As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BaseKey)
+                RegKey.SetValue(ValueName, Value, RegistryValueKind.String)
+            End Using
         Catch Ex As Exception
             Throw New Exception("Unable to open registry [SET " & ValueName & "].  Error: " & Ex.Message, Ex)
         End Try
