@@ -74,11 +74,12 @@ Public Class Form1
     End Sub
 
     Private Sub ButtonChooseSound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonChooseSound.Click
-        Dim sf As New SelectFile("*.WAV")
+        Using sf As New SelectFile("*.WAV")
 
-        If sf.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            TextBoxSound.Text = sf.FileName
-        End If
+            If sf.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                TextBoxSound.Text = sf.FileName
+            End If
+        End Using
     End Sub
 
     Private Sub MenuItemSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSave.Click
