@@ -78,8 +78,8 @@ Public Class SelectFile
         Dim baseNode As New TreeNode
 
         Try
-            baseNode.ImageIndex = 1
-            baseNode.SelectedImageIndex = 0
+            baseNode.ImageIndex = icoClose
+            baseNode.SelectedImageIndex = icoOpen
             baseNode.Text = "\"
 
             Me.TreeView1.Nodes.Add(baseNode)
