@@ -50,8 +50,6 @@ Public Class SelectFile
 
     Private Sub SelectFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim imageListSplit As New List(Of Image)
-
         ' Scale the ImageList to the screen DPI (relative to 96 DPI)
         Using gfx As Graphics = Me.CreateGraphics()
             ' At 144 DPI the scale is 1.5, so a 16x16 image size becomes 24x24.
