@@ -162,13 +162,13 @@ Public Class SelectFile
         End Try
         Try
             ' _filter is "*" when no filter was supplied, or after Show all files is chosen.
-            For Each sqlFile As IO.FileInfo In myDir.GetFiles(_filter)
+            For Each file As IO.FileInfo In myDir.GetFiles(_filter)
                 myNode = New TreeNode
-                myNode.Text = sqlFile.Name
+                myNode.Text = file.Name
                 myNode.ImageIndex = icoFile
                 myNode.SelectedImageIndex = icoFile
                 parentNode.Nodes.Add(myNode)
-            Next 'sqlFile 
+            Next 'file 
         Catch e As Exception
             MsgBox(e.ToString)
         End Try
