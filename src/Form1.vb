@@ -92,10 +92,9 @@ Public Class Form1
         If hDev.ToInt32 <> -1 Then DeregisterService(hDev)
         ' Short pause between unloading and loading the service again.
         Threading.Thread.Sleep(100)
-        Dim x As String = "ReRemindSvc"
         ' Starts the service again from its registry key name, so that it picks up the saved
         ' settings.
-        ActivateService(x, 0)
+        ActivateService("ReRemindSvc", 0)
 
         Me.Close()
     End Sub
